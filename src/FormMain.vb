@@ -51,7 +51,7 @@ Public Class FormMain
             dgvInput.CurrentCell = Nothing
             '日付を現在の日付に設定
             Dim TodayDate As DateTime = DateTime.Now
-            dtpDate.Text = String.Format(CStr(TodayDate), "yyyy年MM月dd日")
+            dtpDate.Value = TodayDate
             '出力[kW]のコンボボックスに項目を追加
             With ColumnOutputkW.Items
                 ' The blank first item lets a user clear a selection. In VB an empty string
