@@ -429,21 +429,22 @@ Public Class FormMain
                            AndAlso Not dgvInput.Rows(iState).Cells("ColumnSFJR").Value = Nothing Then
                             ' Unit prices are optional. The flag records whether one was entered,
                             ' and the price and payback columns need both prices of a pair. The
-                            ' cell holds the text produced by dgvInput_CellEndEdit.
+                            ' cell holds the text produced by dgvInput_CellEndEdit, whose leading
+                            ' "\" is dropped before the conversion.
                             bSFJROK = True
-                            dInputSFJR = CDbl(dgvInput.Rows(iState).Cells("ColumnSFJR").Value)
+                            dInputSFJR = CDbl(CStr(dgvInput.Rows(iState).Cells("ColumnSFJR").Value).TrimStart("\"c))
                             xlSheet(iState + 9, 10).Value = dgvInput.Rows(iState).Cells("ColumnSFJR").Value
                         End If
                         If Not dgvInput.Rows(iState).Cells("ColumnSFHR") Is DBNull.Value _
                            AndAlso Not dgvInput.Rows(iState).Cells("ColumnSFHR").Value = Nothing Then
                             bSFHROK = True
-                            dInputSFHR = CDbl(dgvInput.Rows(iState).Cells("ColumnSFHR").Value)
+                            dInputSFHR = CDbl(CStr(dgvInput.Rows(iState).Cells("ColumnSFHR").Value).TrimStart("\"c))
                             xlSheet(iState + 9, 11).Value = dgvInput.Rows(iState).Cells("ColumnSFHR").Value
                         End If
                         If Not dgvInput.Rows(iState).Cells("ColumnSFPR") Is DBNull.Value _
                            AndAlso Not dgvInput.Rows(iState).Cells("ColumnSFPR").Value = Nothing Then
                             bSFPROK = True
-                            dInputSFPR = CDbl(dgvInput.Rows(iState).Cells("ColumnSFPR").Value)
+                            dInputSFPR = CDbl(CStr(dgvInput.Rows(iState).Cells("ColumnSFPR").Value).TrimStart("\"c))
                             xlSheet(iState + 9, 12).Value = dgvInput.Rows(iState).Cells("ColumnSFPR").Value
                         End If
                         '運転種目がインバータ運転の場合、MM-EFSを出力
@@ -453,7 +454,7 @@ Public Class FormMain
                             If Not dgvInput.Rows(iState).Cells("ColumnMMEFS") Is DBNull.Value _
                                AndAlso Not dgvInput.Rows(iState).Cells("ColumnMMEFS").Value = Nothing Then
                                 bMMEFSOK = True
-                                dInputMMEFS = CDbl(dgvInput.Rows(iState).Cells("ColumnMMEFS").Value)
+                                dInputMMEFS = CDbl(CStr(dgvInput.Rows(iState).Cells("ColumnMMEFS").Value).TrimStart("\"c))
                                 xlSheet(iState + 9, 13).Value = dgvInput.Rows(iState).Cells("ColumnMMEFS").Value
                             End If
                         Else
