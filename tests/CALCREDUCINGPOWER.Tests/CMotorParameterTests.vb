@@ -7,12 +7,14 @@ Public Class CMotorParameterTests
     Public Sub CodedRecordIs31BytesAndDecodesBackByTheSameMethod(ByVal method As Integer)
         Dim path As String = IO.Path.GetTempFileName()
         Try
-            Dim plain As CMotorParameter = Record(3, 1, 400, 50, 0)
-            plain.Volume = 1850
-            plain.Loss = {100, 200, 300, 400, 500, 0}
-            Dim coded As CMotorParameter = Record(3, 1, 400, 50, 0)
-            coded.Volume = 1850
-            coded.Loss = {100, 200, 300, 400, 500, 0}
+            Dim make As Func(Of CMotorParameter) = Function()
+                                                       Dim r As CMotorParameter = Record(3, 1, 400, 50, 0)
+                                                       r.Volume = 1850
+                                                       r.Loss = {100, 200, 300, 400, 500, 0}
+                                                       Return r
+                                                   End Function
+            Dim plain As CMotorParameter = make()
+            Dim coded As CMotorParameter = make()
             coded.ConvertData(method)
             Assert.NotEqual(plain.Volume, coded.Volume)
             Using fs As New IO.FileStream(path, IO.FileMode.Create)

@@ -17,6 +17,14 @@ Public Class ReportTests
         Next
     End Sub
 
+    ''' <summary>The saved report's cells, by the program's zero-based (row, column).</summary>
+    Private Shared Function SavedCells(ByVal path As String) As Func(Of Integer, Integer, Object)
+        Using book As New ExcelPackage(New IO.FileInfo(path))
+            Dim values As Object(,) = CType(book.Workbook.Worksheets("省エネ計算シート").Cells("A1:V60").Value, Object(,))
+            Return Function(r, c) values(r, c)
+        End Using
+    End Function
+
     Private Shared Function Output(ByVal form As FormMain, ByVal path As String) As List(Of String)
         Return Answering(Sub() form.btnOutputCalc.PerformClick(), saveAs:=path)
     End Function
@@ -37,37 +45,34 @@ Public Class ReportTests
             Assert.Equal(2, texts.Count)
             Assert.Equal("出力が完了しました。", texts(0))
             Assert.EndsWith(vbCrLf & vbCrLf & "2行目：SF-JR、SF-HR、SF-PR", texts(1))
-            Using book As New ExcelPackage(New IO.FileInfo(path))
-                Dim sheet As ExcelWorksheet = book.Workbook.Worksheets("省エネ計算シート")
-                Dim cell As Func(Of Integer, Integer, Object) = Function(r, c) sheet.Cells(r + 1, c + 1).Value
-                Assert.Equal("商用運転", cell(3, 13))
-                Assert.Equal("7.5", cell(9, 1))
-                Assert.Equal("200 / 60", cell(9, 3))
-                Assert.Equal("-", cell(9, 5))
-                Assert.Equal("\100,000", cell(9, 10))
-                Assert.Equal("-", cell(9, 13))
-                ' 7.5 kW x 80 % x 2 units; the total adds row 2's 0.75 x 80 % x 1.
-                Assert.Equal(12.0, CDbl(cell(20, 1)), 6)
-                Assert.Equal(12.6, CDbl(cell(25, 1)), 6)
-                ' Each motor gives 6000 W against its loss: 1000, 800 and 700 W.
-                Assert.Equal(6000 / 7000 * 100, CDbl(cell(20, 2)), 6)
-                Assert.Equal(6000 / 6800 * 100, CDbl(cell(20, 7)), 6)
-                Assert.Equal(6000 / 6700 * 100, CDbl(cell(20, 12)), 6)
-                ' Input 14.0 kW for SF-JR over 7200 h, at 16 yen and 0.555 kg per kWh.
-                Dim energy As Double = CDbl(cell(20, 4))
-                Assert.InRange(energy, 100800, 100801)
-                Assert.Equal(Math.Ceiling(energy * 16), CDbl(cell(20, 5)))
-                Assert.Equal(Math.Ceiling(energy * 0.555) / 1000, CDbl(cell(20, 6)), 6)
-                Assert.Equal(energy, CDbl(cell(25, 4)))
-                ' SF-JR to SF-HR: energy and charge saved, price difference for 2 units, payback.
-                Assert.Equal(energy - CDbl(cell(20, 9)), CDbl(cell(33, 2)))
-                Dim saving As Double = CDbl(cell(20, 5)) - CDbl(cell(20, 10))
-                Assert.Equal(saving, CDbl(cell(33, 3)))
-                Assert.Equal(40000.0, CDbl(cell(33, 5)))
-                Assert.Equal(40000 / saving, CDbl(cell(33, 6)), 9)
-                Assert.Equal(40000 / saving, CDbl(cell(38, 6)), 9)
-                Assert.Equal("○", cell(33, 1))
-            End Using
+            Dim cell As Func(Of Integer, Integer, Object) = SavedCells(path)
+            Assert.Equal("商用運転", cell(3, 13))
+            Assert.Equal("7.5", cell(9, 1))
+            Assert.Equal("200 / 60", cell(9, 3))
+            Assert.Equal("-", cell(9, 5))
+            Assert.Equal("\100,000", cell(9, 10))
+            Assert.Equal("-", cell(9, 13))
+            ' 7.5 kW x 80 % x 2 units; the total adds row 2's 0.75 x 80 % x 1.
+            Assert.Equal(12.0, CDbl(cell(20, 1)), 6)
+            Assert.Equal(12.6, CDbl(cell(25, 1)), 6)
+            ' Each motor gives 6000 W against its loss: 1000, 800 and 700 W.
+            Assert.Equal(6000 / 7000 * 100, CDbl(cell(20, 2)), 6)
+            Assert.Equal(6000 / 6800 * 100, CDbl(cell(20, 7)), 6)
+            Assert.Equal(6000 / 6700 * 100, CDbl(cell(20, 12)), 6)
+            ' Input 14.0 kW for SF-JR over 7200 h, at 16 yen and 0.555 kg per kWh.
+            Dim energy As Double = CDbl(cell(20, 4))
+            Assert.InRange(energy, 100800, 100801)
+            Assert.Equal(Math.Ceiling(energy * 16), CDbl(cell(20, 5)))
+            Assert.Equal(Math.Ceiling(energy * 0.555) / 1000, CDbl(cell(20, 6)), 6)
+            Assert.Equal(energy, CDbl(cell(25, 4)))
+            ' SF-JR to SF-HR: energy and charge saved, price difference for 2 units, payback.
+            Assert.Equal(energy - CDbl(cell(20, 9)), CDbl(cell(33, 2)))
+            Dim saving As Double = CDbl(cell(20, 5)) - CDbl(cell(20, 10))
+            Assert.Equal(saving, CDbl(cell(33, 3)))
+            Assert.Equal(40000.0, CDbl(cell(33, 5)))
+            Assert.Equal(40000 / saving, CDbl(cell(33, 6)), 9)
+            Assert.Equal(40000 / saving, CDbl(cell(38, 6)), 9)
+            Assert.Equal("○", cell(33, 1))
         Finally
             CloseMain(form)
             IO.File.Delete(path)
@@ -86,19 +91,16 @@ Public Class ReportTests
                     "ColumnDayPerYear", "100", "ColumnSFJR", "100000", "ColumnMMEFS", "150000")
 
             Assert.Equal({"出力が完了しました。"}, Output(form, path))
-            Using book As New ExcelPackage(New IO.FileInfo(path))
-                Dim sheet As ExcelWorksheet = book.Workbook.Worksheets("省エネ計算シート")
-                Dim cell As Func(Of Integer, Integer, Object) = Function(r, c) sheet.Cells(r + 1, c + 1).Value
-                Assert.Equal("インバータ運転", cell(3, 13))
-                Assert.Equal("200 / 60", cell(9, 3))
-                Assert.Equal(35.0, CDbl(cell(9, 5)))
-                ' 7.5 kW x 35/60 x 80 % = 3500 W; losses halfway between 20 and 50 Hz.
-                Assert.Equal(3.5, CDbl(cell(20, 1)), 6)
-                Assert.Equal(3500 / 4050 * 100, CDbl(cell(20, 2)), 6)
-                Assert.Equal(3500 / 3725 * 100, CDbl(cell(20, 17)), 6)
-                Assert.Equal(CDbl(cell(20, 4)) - CDbl(cell(20, 19)), CDbl(cell(33, 17)))
-                Assert.Equal(50000.0, CDbl(cell(33, 20)))
-            End Using
+            Dim cell As Func(Of Integer, Integer, Object) = SavedCells(path)
+            Assert.Equal("インバータ運転", cell(3, 13))
+            Assert.Equal("200 / 60", cell(9, 3))
+            Assert.Equal(35.0, CDbl(cell(9, 5)))
+            ' 7.5 kW x 35/60 x 80 % = 3500 W; losses halfway between 20 and 50 Hz.
+            Assert.Equal(3.5, CDbl(cell(20, 1)), 6)
+            Assert.Equal(3500 / 4050 * 100, CDbl(cell(20, 2)), 6)
+            Assert.Equal(3500 / 3725 * 100, CDbl(cell(20, 17)), 6)
+            Assert.Equal(CDbl(cell(20, 4)) - CDbl(cell(20, 19)), CDbl(cell(33, 17)))
+            Assert.Equal(50000.0, CDbl(cell(33, 20)))
         Finally
             CloseMain(form)
             IO.File.Delete(path)
