@@ -316,17 +316,17 @@ Public Class FormMain
                     xlSheet(57, 21).Value = lblVer.Text
                     '担当者が編集されている場合のみ出力する
                     If m_bPreByTextChanged Then
-                        ' Only the first line break splits the text. Example: "A\r\nB C" puts "A"
-                        ' in row 2 and "B C" in row 3, with + 2 skipping the CR LF.
+                        ' Only the first line break (Environment.NewLine, which Enter inserts) splits
+                        ' the text. Example: "A" & NewLine & "B C" puts "A" in row 2 and "B C" in row 3.
                         ' txtPreparedBy_TextChanged has already joined any further lines into the
                         ' second line.
-                        Dim i As Integer = txtPreparedBy.Text.IndexOf(ControlChars.CrLf)
+                        Dim i As Integer = txtPreparedBy.Text.IndexOf(Environment.NewLine)
                         If i = -1 Then
                             xlSheet(2, 19).Value = txtPreparedBy.Text
                         Else
                             ' 2行以上入力された場合は2行目以降を連結
                             xlSheet(2, 19).Value = txtPreparedBy.Text.Substring(0, i)
-                            xlSheet(3, 19).Value = txtPreparedBy.Text.Substring(i + 2, txtPreparedBy.Text.Length - i - 2)
+                            xlSheet(3, 19).Value = txtPreparedBy.Text.Substring(i + Environment.NewLine.Length, txtPreparedBy.Text.Length - i - Environment.NewLine.Length)
                         End If
                     End If
                     ' The rate text has passed the blank check and the Leave normalisation. The
@@ -1380,13 +1380,14 @@ Public Class FormMain
         Try
             m_bPreByTextChanged = True
 
-            Dim i As Integer = txtPreparedBy.Text.IndexOf(ControlChars.CrLf)
+            Dim i As Integer = txtPreparedBy.Text.IndexOf(Environment.NewLine)
             If Not i = -1 Then
                 ' 2行以上入力された場合は2行目以降を連結して表示
-                Dim tmp As String = txtPreparedBy.Text.Substring(txtPreparedBy.Text.IndexOf(ControlChars.CrLf) + 2, _
-                                                              txtPreparedBy.TextLength - txtPreparedBy.Text.IndexOf(ControlChars.CrLf) - 2)
-                ' Example: "A\r\nB\r\nC" becomes "A\r\nB C".
-                txtPreparedBy.Text = txtPreparedBy.Text.Substring(0, i + 2) & tmp.Replace(ControlChars.CrLf, " ")
+                Dim tmp As String = txtPreparedBy.Text.Substring(txtPreparedBy.Text.IndexOf(Environment.NewLine) + Environment.NewLine.Length, _
+                                                              txtPreparedBy.TextLength - txtPreparedBy.Text.IndexOf(Environment.NewLine) - Environment.NewLine.Length)
+                ' Example, with NewLine the break that Enter inserts: "A" & NewLine & "B" & NewLine & "C"
+                ' becomes "A" & NewLine & "B C".
+                txtPreparedBy.Text = txtPreparedBy.Text.Substring(0, i + Environment.NewLine.Length) & tmp.Replace(Environment.NewLine, " ")
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, m_strMsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -76,13 +76,8 @@ Public Class InputTests
     Public Sub PreparedByIsHeldToTwoLines()
         Dim form As FormMain = OpenMain()
         Try
-            ' Entering selects the placeholder, so the first key replaces it.
-            form.txtPreparedBy.Focus()
-            form.txtPreparedBy.SelectedText = "A"
-            For Each typed As String In {vbCrLf, "B", vbCrLf, "C"}
-                form.txtPreparedBy.AppendText(typed)
-            Next
-            Assert.Equal("A" & vbCrLf & "B C", form.txtPreparedBy.Text)
+            TypePreparedBy(form, "A", "B", "C")
+            Assert.Equal("A" & Environment.NewLine & "B C", form.txtPreparedBy.Text)
         Finally
             CloseMain(form)
         End Try

@@ -39,6 +39,7 @@ Public Class ReportTests
                     "ColumnDayPerYear", "300", "ColumnSFJR", "100000", "ColumnSFHR", "120000", "ColumnSFPR", "130000")
             FillRow(form, 1, "0.75", "200 / 60", "ColumnLoadFactor", "80", "ColumnUnitCnt", "1", "ColumnHourPerDay", "8",
                     "ColumnDayPerYear", "200")
+            TypePreparedBy(form, "Line1", "Line2", "Line3")
 
             Dim texts As List(Of String) = Output(form, path)
 
@@ -47,6 +48,8 @@ Public Class ReportTests
             Assert.EndsWith(vbCrLf & vbCrLf & "2行目：SF-JR、SF-HR、SF-PR", texts(1))
             Dim cell As Func(Of Integer, Integer, Object) = SavedCells(path)
             Assert.Equal("商用運転", cell(3, 13))
+            Assert.Equal("Line1", cell(2, 19))
+            Assert.Equal("Line2 Line3", cell(3, 19))
             Assert.Equal("7.5", cell(9, 1))
             Assert.Equal("200 / 60", cell(9, 3))
             Assert.Equal("-", cell(9, 5))

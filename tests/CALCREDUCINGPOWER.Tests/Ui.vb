@@ -67,6 +67,19 @@ Friend Module Ui
                          End Sub)
     End Function
 
+    ''' <summary>
+    ''' Types lines into the prepared-by box with the break that Enter inserts (Environment.NewLine).
+    ''' </summary>
+    Sub TypePreparedBy(ByVal form As FormMain, ByVal ParamArray lines() As String)
+        ' Entering selects the placeholder, so the first key replaces it.
+        form.txtPreparedBy.Focus()
+        form.txtPreparedBy.SelectedText = lines(0)
+        For Each line As String In lines.Skip(1)
+            form.txtPreparedBy.AppendText(Environment.NewLine)
+            form.txtPreparedBy.AppendText(line)
+        Next
+    End Sub
+
     Private Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim t As Type = target.GetType()
         Do
