@@ -167,36 +167,39 @@ Public Class CCalcEff
         ' on every call.
         Mainfstream = New IO.FileStream("MaskedFile.bin", IO.FileMode.Open, IO.FileAccess.Read)
         MotorPara = New CMotorParameter
-        For iStart = 0 To CInt(Mainfstream.Length) - 1 Step 31
-            MotorPara.ReadData(Mainfstream)
-            ' The method rotates 1, 2, 3 by record position. Every record must therefore be read
-            ' and decoded in order, even non-matching ones, or later records decode with the wrong
-            ' method.
-            MotorPara.ConvertData(iMethod)        '// decode data
-            iMethod = iMethod + 1
-            If iMethod >= 4 Then iMethod = 1
+        Try
+            For iStart = 0 To CInt(Mainfstream.Length) - 1 Step 31
+                MotorPara.ReadData(Mainfstream)
+                ' The method rotates 1, 2, 3 by record position. Every record must therefore be read
+                ' and decoded in order, even non-matching ones, or later records decode with the wrong
+                ' method.
+                MotorPara.ConvertData(iMethod)        '// decode data
+                iMethod = iMethod + 1
+                If iMethod >= 4 Then iMethod = 1
 
-            ' Capacity is held in hundredths of a kW, for example 7.5 kW is 750. CShort rounds,
-            ' and capacities above 327.67 kW raise OverflowException.
-            Dim shtVol As Short = CShort(dVolume * 100)
-            If iMachineType = MotorPara.MachineType AndAlso iRunType = MotorPara.RunType AndAlso _
-               shtVol = MotorPara.Volume AndAlso CShort(iPole) = MotorPara.Pole AndAlso _
-               CShort(dVolt) = MotorPara.Volt AndAlso CShort(dFreq) = MotorPara.Freq Then
-                If MotorPara.Enable = 1 Then
-                    bGetMainLoss = True
-                    dLoss(0) = MotorPara.Loss(0)
-                    dLoss(1) = MotorPara.Loss(1)
-                    dLoss(2) = MotorPara.Loss(2)
-                    dLoss(3) = MotorPara.Loss(3)
-                    dLoss(4) = MotorPara.Loss(4)
-                    Exit For
-                Else
-                    bGetMainLoss = False
-                    Exit For
+                ' Capacity is held in hundredths of a kW, for example 7.5 kW is 750. CShort rounds,
+                ' and capacities above 327.67 kW raise OverflowException.
+                Dim shtVol As Short = CShort(dVolume * 100)
+                If iMachineType = MotorPara.MachineType AndAlso iRunType = MotorPara.RunType AndAlso _
+                   shtVol = MotorPara.Volume AndAlso CShort(iPole) = MotorPara.Pole AndAlso _
+                   CShort(dVolt) = MotorPara.Volt AndAlso CShort(dFreq) = MotorPara.Freq Then
+                    If MotorPara.Enable = 1 Then
+                        bGetMainLoss = True
+                        dLoss(0) = MotorPara.Loss(0)
+                        dLoss(1) = MotorPara.Loss(1)
+                        dLoss(2) = MotorPara.Loss(2)
+                        dLoss(3) = MotorPara.Loss(3)
+                        dLoss(4) = MotorPara.Loss(4)
+                        Exit For
+                    Else
+                        bGetMainLoss = False
+                        Exit For
+                    End If
                 End If
-            End If
-        Next
-        Mainfstream.Close()
+            Next
+        Finally
+            Mainfstream.Close()
+        End Try
 
         ReadLossFromData = bGetMainLoss
 
