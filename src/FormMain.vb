@@ -222,6 +222,10 @@ Public Class FormMain
             TextRenderer.DrawText(e.Graphics, "（１台当たりのモータ価格）", dgvInput.ColumnHeadersDefaultCellStyle.Font, rect, dgvInput.ColumnHeadersDefaultCellStyle.ForeColor)
         Catch ex As Exception
             MessageBox.Show(ex.Message, m_strMsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not penLine Is Nothing Then penLine.Dispose()
+            If Not fntMark Is Nothing Then fntMark.Dispose()
+            If Not brsBack Is Nothing Then brsBack.Dispose()
         End Try
     End Sub
 
