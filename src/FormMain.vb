@@ -1488,7 +1488,7 @@ Public Class FormMain
         ' positive first. The combo box columns match no branch and are left unchanged.
         Dim dNo As Double
         Dim sNo As String
-        Dim iNo As Integer
+        Dim iNo As Long
         Try
             If Not dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DBNull.Value AndAlso Not dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then
                 If e.ColumnIndex = dgvInput.Columns("ColumnSFJR").Index OrElse _
@@ -1517,7 +1517,7 @@ Public Class FormMain
                             ' unchanged. Example: 1234.5 becomes "\1,234.5", and 1234 becomes
                             ' "\1,234" at 2272.
                             If dNo.ToString.IndexOf(".") > -1 Then
-                                iNo = CInt(dNo.ToString.Substring(0, dNo.ToString.IndexOf(".")))
+                                iNo = CLng(dNo.ToString.Substring(0, dNo.ToString.IndexOf(".")))
                                 dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "\" + iNo.ToString("#,0")
                                 dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex).Value &= dNo.ToString.Substring(dNo.ToString.IndexOf("."))
                             Else    '小数点以下がない場合は円マークと桁区切りをつける
