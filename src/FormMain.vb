@@ -193,7 +193,7 @@ Public Class FormMain
             rect.Y += 2
             TextRenderer.DrawText(e.Graphics, "モータ", dgvInput.ColumnHeadersDefaultCellStyle.Font, rect, dgvInput.ColumnHeadersDefaultCellStyle.ForeColor)
             ' These offsets place the red asterisk just after the "モータ" text and slightly raised.
-            ' The offset at 1085 does the same for the wider "運転条件" text.
+            ' The offset below does the same for the wider "運転条件" text.
             rect.X += 22
             rect.Y -= 3
             TextRenderer.DrawText(e.Graphics, "＊", fntMark, rect, Color.Red)
@@ -387,7 +387,7 @@ Public Class FormMain
                         Dim dOutputMMEFSCo2 As Double
 
                         ' The combo box cell holds text such as "18.5", which converts to Double
-                        ' implicitly because only Option Explicit is set. The pole count at 1244
+                        ' implicitly because only Option Explicit is set. The pole count below
                         ' converts the same way.
                         Dim dOutputSumkW As Double = dgvInput.Rows(iState).Cells("ColumnOutputkW").Value()
                         xlSheet(iState + 9, 1).Value = dgvInput.Rows(iState).Cells("ColumnOutputkW").Value
@@ -1515,7 +1515,7 @@ Public Class FormMain
                         Else
                             ' Only the integer part gets separators; the fraction is appended
                             ' unchanged. Example: 1234.5 becomes "\1,234.5", and 1234 becomes
-                            ' "\1,234" at 2272.
+                            ' "\1,234" in the Else branch.
                             If dNo.ToString.IndexOf(".") > -1 Then
                                 iNo = CLng(dNo.ToString.Substring(0, dNo.ToString.IndexOf(".")))
                                 dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "\" + iNo.ToString("#,0")
