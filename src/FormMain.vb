@@ -495,7 +495,7 @@ Public Class FormMain
                         '　効率単位ループ
                         '--------------------------------
                         Dim objCalcEff As New CCalcEff
-                        Dim dListEffs As Double() = New Double(3) {}
+                        Dim dListEffs As Double()
 
                         If radioCommercial.Checked Then
                             ' "400 / 50" gives " 50" after the slash, which trims and converts to
@@ -505,17 +505,17 @@ Public Class FormMain
                             dFreq = CDbl((strVoltFreq.Substring(strVoltFreq.IndexOf("/") + 1, (strVoltFreq.Length - (strVoltFreq.IndexOf("/") + 1)))).Trim)
                         End If
 
-                        Dim dicRunType As Integer
+                        Dim iRunType As Integer
                         If radioInverter.Checked Then
                             'インバータ
-                            dicRunType = eRunType.INVERTER
+                            iRunType = eRunType.INVERTER
                         Else
                             '商用
-                            dicRunType = eRunType.COMMERCIAL
+                            iRunType = eRunType.COMMERCIAL
                         End If
 
                         'データ抽出/効率計算
-                        dListEffs = objCalcEff.ExtractDataAndCalcEff(CInt(dicRunType), CDbl(dOutputSumkW), CInt(iPoleCnt), strVoltFreq, CDbl(dFreq), dLoadFactor)
+                        dListEffs = objCalcEff.ExtractDataAndCalcEff(iRunType, dOutputSumkW, iPoleCnt, strVoltFreq, dFreq, dLoadFactor)
                         '配列の添字[0]～[3]に順番に[SF-JR]、[SF-HR]、[SF-PR]、[MM-EFS]効率の値が設定されている
                         If dListEffs(0) = -1 Then
                             ' A value of -1 is treated as "no data for this class". The class is
@@ -950,8 +950,8 @@ Public Class FormMain
                         ' efficiencies. Inverter 4-pole rows also need MM-EFS; other pole counts
                         ' do not. An incomplete row still has its available results written; it is
                         ' only reported after the file is saved.
-                        If (bCalcSFJR And bCalcSFHR And bCalcSFPR And dicRunType = eRunType.COMMERCIAL) _
-                          Or (bCalcSFJR And bCalcSFHR And bCalcSFPR And (bCalcMMEFS Or (iPoleCnt <> 4)) And dicRunType = eRunType.INVERTER) Then
+                        If (bCalcSFJR And bCalcSFHR And bCalcSFPR And iRunType = eRunType.COMMERCIAL) _
+                          Or (bCalcSFJR And bCalcSFHR And bCalcSFPR And (bCalcMMEFS Or (iPoleCnt <> 4)) And iRunType = eRunType.INVERTER) Then
                             '計算OK
                         Else
                             'NG
@@ -968,7 +968,7 @@ Public Class FormMain
                             If Not bCalcSFPR Then
                                 strError = strError & "SF-PR、"
                             End If
-                            If Not bCalcMMEFS And dicRunType = eRunType.INVERTER And iPoleCnt = 4 Then
+                            If Not bCalcMMEFS And iRunType = eRunType.INVERTER And iPoleCnt = 4 Then
                                 strError = strError & "MM-EFS、"
                             End If
                             ' Whenever this branch runs, at least one class name ending in "、" has
