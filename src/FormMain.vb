@@ -50,8 +50,7 @@ Public Class FormMain
             '入力テーブルの選択状態を解除
             dgvInput.CurrentCell = Nothing
             '日付を現在の日付に設定
-            Dim TodayDate As DateTime = DateTime.Now
-            dtpDate.Value = TodayDate
+            dtpDate.Value = DateTime.Now
             '出力[kW]のコンボボックスに項目を追加
             With ColumnOutputkW.Items
                 ' The blank first item lets a user clear a selection. In VB an empty string
