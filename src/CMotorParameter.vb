@@ -184,12 +184,10 @@ Public Class CMotorParameter
     ''' Any value other than 1 to 3 changes nothing.
     ''' </summary>
     Public Sub ConvertData(ByVal Method As Integer)
-        Dim ConvertKey, MachineTemp As Byte
-        Dim VolumeTemp, VoltTemp As Short
+        Dim ConvertKey As Byte
+        Dim VolumeTemp As Short
         Dim LossTemp As Integer
-        MachineTemp = 0
         VolumeTemp = 0
-        VoltTemp = 0
         LossTemp = 0
         SELECT CASE Method
             case 1
@@ -199,7 +197,6 @@ Public Class CMotorParameter
                 m_byteRunType = m_byteRunType xor ConvertKey
                 m_shortVolume = m_shortVolume xor VolumeTemp
                 m_shortVolt = not m_shortVolt
-                VoltTemp = &H6539
                 LossTemp = &H2FF1508
                 m_intLoss(0) = m_intLoss(0) xor LossTemp
                 m_intLoss(1) = Not m_intLoss(1)
@@ -211,7 +208,6 @@ Public Class CMotorParameter
                 m_byteRunType = m_byteRunType xor ConvertKey
                 m_shortVolume = m_shortVolume xor VolumeTemp
                 m_shortVolt = not m_shortVolt
-                VoltTemp = &H760B
                 LossTemp = &HA9428
                 m_intLoss(2) = m_intLoss(2) xor LossTemp
                 m_intLoss(3) = Not m_intLoss(3)
@@ -222,7 +218,6 @@ Public Class CMotorParameter
                 m_byteMachineType = m_byteMachineType xor ConvertKey
                 m_shortVolume = not m_shortVolume
                 m_shortVolt = m_shortVolt xor VolumeTemp
-                VoltTemp = &H254
                 LossTemp = &HBDAE74
                 m_intLoss(0) = m_intLoss(0) Xor LossTemp
                 m_intLoss(1) = m_intLoss(1) Xor LossTemp
