@@ -223,7 +223,7 @@ Public Class CCalcEff
         dblB = 0.0
         dblC = 0.0
         ' k comes from X, so Y must have at least as many elements.
-        k = CInt(X.Length)
+        k = X.Length
         dblF2 = 0.0
         dblF3 = 0.0
         dblF5 = 0.0
