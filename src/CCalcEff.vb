@@ -26,7 +26,6 @@ Public Class CCalcEff
         Dim dVal(3) As Double
         Dim dblLoadF(4) As Double
         Dim dblVolt As Double
-        Dim dblLoss As Double
         Dim i As Integer
 
         dVal(0) = -1                   '//ex: 30% 負載效率
@@ -42,7 +41,7 @@ Public Class CCalcEff
         dblLoadF(4) = 125
         If iRunType = eRunType.INVERTER Then           '//變頻機型       : 變頻機型需要用額定頻率來判斷機型
             Dim bTableF As Boolean
-            Dim dblHighTableF, dblLowTableF, dblLoadF1, dblLoadF2 As Double
+            Dim dblHighTableF, dblLowTableF As Double
             bTableF = True
             dblHighTableF = -1
             dblLowTableF = -1
@@ -210,7 +209,7 @@ Public Class CCalcEff
     '      For X, Y mapping  Quadratic Equation: Output:   Loss=> Loss = f(LoadFactor)
     Public Function CalcLossW(ByVal X As Double(), ByVal Y As Double(), ByVal dLoadFactor100 As Double) As Double
         Dim dblA, dblB, dblC As Double
-        Dim dblF1, dblF2, dblF3, dblF4, dblF5, dblF6, dblF7, dblF8, dblF As Double
+        Dim dblF2, dblF3, dblF4, dblF5, dblF6, dblF7, dblF8, dblF As Double
         Dim dblXTemp, dblYTemp As Double
         Dim i, k As Integer
         Dim dblTemp As Double
