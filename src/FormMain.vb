@@ -1386,8 +1386,8 @@ Public Class FormMain
             Dim i As Integer = txtPreparedBy.Text.IndexOf(Environment.NewLine)
             If Not i = -1 Then
                 ' 2行以上入力された場合は2行目以降を連結して表示
-                Dim tmp As String = txtPreparedBy.Text.Substring(txtPreparedBy.Text.IndexOf(Environment.NewLine) + Environment.NewLine.Length, _
-                                                              txtPreparedBy.TextLength - txtPreparedBy.Text.IndexOf(Environment.NewLine) - Environment.NewLine.Length)
+                Dim tmp As String = txtPreparedBy.Text.Substring(i + Environment.NewLine.Length, _
+                                                              txtPreparedBy.TextLength - i - Environment.NewLine.Length)
                 ' Example, with NewLine the break that Enter inserts: "A" & NewLine & "B" & NewLine & "C"
                 ' becomes "A" & NewLine & "B C".
                 txtPreparedBy.Text = txtPreparedBy.Text.Substring(0, i + Environment.NewLine.Length) & tmp.Replace(Environment.NewLine, " ")
